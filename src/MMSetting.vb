@@ -1,0 +1,34 @@
+''' <summary>
+''' Edits the monitor's settings. OK writes them to My.Settings and applies them to the monitor as
+''' MainForm_Load and BtnVScreen_Click do; Cancel leaves them.
+''' </summary>
+Public Class MMSetting
+
+    Private Sub MMSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        nudDGVTop.Value = My.Settings.DGV_Top
+        nudDGVLeftMargin.Value = My.Settings.DGVLeftMargin
+        nudBorderHeight.Value = My.Settings.BorderHeight
+        nudFontSize.Value = My.Settings.FontSize
+        nudRankWait.Value = My.Settings.RankWait
+        nudMaxRank.Value = My.Settings.MaxRank
+    End Sub
+
+    Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        My.Settings.DGV_Top = nudDGVTop.Value
+        My.Settings.DGVLeftMargin = nudDGVLeftMargin.Value
+        My.Settings.BorderHeight = nudBorderHeight.Value
+        My.Settings.FontSize = nudFontSize.Value
+        My.Settings.RankWait = nudRankWait.Value
+        My.Settings.MaxRank = nudMaxRank.Value
+
+        MiniMonitor.MMPanel.Location = New Point(0, My.Settings.DGV_Top)
+        MiniMonitor.DgvVScreen.Location = New Point(My.Settings.DGVLeftMargin, 0)
+        If My.Settings.BorderHeight = 0 Then
+            MiniMonitor.DgvVScreen.CellBorderStyle = DataGridViewCellBorderStyle.SunkenHorizontal
+        Else
+            MiniMonitor.DgvVScreen.CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal
+        End If
+        MiniMonitor.DgvVScreen.DefaultCellStyle.Font = New Font(MainForm.DGVFontName, My.Settings.FontSize)
+    End Sub
+
+End Class

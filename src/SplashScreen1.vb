@@ -1,0 +1,8 @@
+Public NotInheritable Class SplashScreen1
+
+    Private Sub SplashScreen1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ApplicationTitle.Text = My.Application.Info.Title
+        Version.Text = String.Format(Version.Text, My.Application.Info.Version.ToString)
+    End Sub
+
+End Class
