@@ -2066,7 +2066,7 @@ Public Class MainForm
                 MiniMonitor.FormBorderStyle = FormBorderStyle.Sizable
                 MiniMonitor.Show(Me)
                 TimerSub.Enabled = True
-                If BtnKill.Text = "表示" Then
+                If BtnKill.Text = "競-表" Then
                     MiniMonitor.DgvVScreen.Visible = False
                 Else
                     MiniMonitor.DgvVScreen.DefaultCellStyle.Font = New Font(DGVFontName, My.Settings.FontSize)
