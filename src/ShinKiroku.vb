@@ -21,6 +21,7 @@ Public Class ShinKiroku
         ' Columns(Col) can be styled right after each Add; without the binding those indexes would
         ' not exist yet.
         dgvIchiran.DataSource = Dt
+        AddHandler Dt.Columns.CollectionChanged, Sub(sender, e) AddBoundColumn(dgvIchiran, e)
 
         Dim r As DataRow
         Dim ClassGaru As Boolean
@@ -244,6 +245,7 @@ Public Class ShinKiroku
         Dim hsh As New Hashtable
         Dim SumDT As New DataTable
         dgvKirokuCount.DataSource = SumDT
+        AddHandler SumDT.Columns.CollectionChanged, Sub(sender, e) AddBoundColumn(dgvKirokuCount, e)
 
         SumDT.Columns.Add("名称")
         dgvKirokuCount.Columns(0).Width = 60
@@ -277,6 +279,21 @@ Public Class ShinKiroku
             SumDT.Rows.Add(NewRow)
         Next
 
+    End Sub
+
+    ''' <summary>
+    ''' Gives a bound grid a column for each column added to its table, as the DataGridView does on
+    ''' Windows. Mono's DataGridView leaves the added column out, so there the column is added here
+    ''' and the grid bound again, which keeps the columns it has.
+    ''' </summary>
+    Private Sub AddBoundColumn(grid As DataGridView, e As ComponentModel.CollectionChangeEventArgs)
+        Dim column As DataColumn = e.Element
+        If e.Action <> ComponentModel.CollectionChangeAction.Add OrElse grid.Columns.Contains(column.ColumnName) Then Exit Sub
+        grid.AutoGenerateColumns = False
+        grid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = column.ColumnName, .HeaderText = column.ColumnName, .DataPropertyName = column.ColumnName})
+        Dim source As Object = grid.DataSource
+        grid.DataSource = Nothing
+        grid.DataSource = source
     End Sub
 
     ''' <summary>
