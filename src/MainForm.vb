@@ -2028,6 +2028,9 @@ Public Class MainForm
             If IsNothing(DGV.Rows(rowindex).Cells(2).Value) Then
                 DrawArrow(s)
             End If
+            ' Mono's grid keeps earlier rows selected even with MultiSelect off, so the selection is
+            ' cleared first and only the current lane is highlighted.
+            DGV.ClearSelection()
             DGV.Rows(rowindex).Selected = True
         Catch oExec As Exception
             DrawArrow(s)
