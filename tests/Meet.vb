@@ -2,6 +2,8 @@ Imports System.IO
 Imports Mono.Data.Sqlite
 Imports tormenia.My
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A results file made from stubs/JetOleDb/sample.sql, with the test's own SQL run after it, and
 ''' the program's forms opened on it as the program opens them.
@@ -14,6 +16,7 @@ Module Meet
         Return file
     End Function
 
+    ''' <summary>Runs SQL on a results file, as the meet's results system writes to it.</summary>
     Sub Run(file As String, sql As String)
         Using cn As New SqliteConnection("Data Source=" & file)
             cn.Open()
@@ -24,13 +27,29 @@ Module Meet
         End Using
     End Sub
 
-    ''' <summary>Opens the main window on a file as frmSelectMDB does.</summary>
+    ''' <summary>Opens the main window on a new file as frmSelectMDB does, on its first heat.</summary>
     Function Open(Optional sql As String = "") As MainForm
         MySettings.Default.ResultDataFileName = NewFile(sql)
+        MySettings.Default.MaxRank = 0
+        MySettings.Default.RankWait = 0
         MyProject.Forms.MainForm.Show()
         Application.DoEvents()
         Return MyProject.Forms.MainForm
     End Function
+
+    ''' <summary>Each row's value in a column, as text.</summary>
+    Function Column(grid As DataGridView, name As String) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(name).Value)).ToArray()
+    End Function
+
+    ''' <summary>Lets the forms' timers run for a while.</summary>
+    Sub Pump(milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
 
     ''' <summary>
     ''' Runs check on the dialog that open shows modally, then closes it if check left it open.
@@ -60,6 +79,18 @@ Module Meet
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        MyProject.Forms.MiniMonitor = Nothing
+        MyProject.Forms.MainForm = Nothing
+        MyProject.Forms.frmSelectMDB = Nothing
         Application.DoEvents()
     End Sub
 End Module
+
+''' <summary>Closes every form the test opened.</summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Meet.CloseAll()
+    End Sub
+End Class

@@ -1,11 +1,7 @@
 Imports tormenia.My
 
 Public Class StartTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Meet.CloseAll()
-    End Sub
+    Inherits FormTest
 
     <Fact>
     Public Sub SampleFileOpensTheMainWindowWithTheMeetAndItsHeats()
@@ -15,10 +11,12 @@ Public Class StartTests
         f.btnOpen.PerformClick()
         Dim main = MyProject.Forms.MainForm
         Assert.True(main.Visible)
+        Assert.False(f.Visible)
+        Assert.Equal(f.txtMdbFileName.Text, MySettings.Default.ResultDataFileName)
         Assert.Equal("第１回 サンプル水泳競技大会", main.lbl大会名.Text)
         Assert.Equal(4, main.cmbPro.Items.Count)
         Assert.Equal("No.1 少年男子A  200m自由形 予選 1組/2組 10:00", main.cmbPro.Text)
-        Assert.Equal("山田 太郎", main.DGV.Rows(3).Cells("氏名").Value)
+        Assert.Equal("佐藤 次郎", main.DGV.Rows(0).Cells("氏名").Value)
     End Sub
 
     <Fact>
@@ -31,5 +29,12 @@ Public Class StartTests
         Assert.Equal(f.Text, caption)
         Assert.True(f.Visible)
         Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(w) TypeOf w Is MainForm))
+    End Sub
+
+    <Fact>
+    Public Sub QuitClosesTheMainWindow()
+        Dim main = Meet.Open()
+        main.btnQuit.PerformClick()
+        Assert.True(main.IsDisposed)
     End Sub
 End Class
