@@ -1,6 +1,7 @@
 ''' <summary>
-''' Edits the monitor's settings. OK writes them to My.Settings and applies them to the monitor as
-''' MainForm_Load and BtnVScreen_Click do; Cancel leaves them.
+''' Edits the monitor's settings. OK writes them to My.Settings and applies the border and font to
+''' the monitor as MainForm_Load and BtnVScreen_Click do; the redraw that MainForm runs after the
+''' dialog places the grid by DGV_Top and DGVLeftMargin. Cancel leaves them.
 ''' </summary>
 Public Class MMSetting
 
@@ -21,8 +22,6 @@ Public Class MMSetting
         My.Settings.RankWait = nudRankWait.Value
         My.Settings.MaxRank = nudMaxRank.Value
 
-        MiniMonitor.MMPanel.Location = New Point(0, My.Settings.DGV_Top)
-        MiniMonitor.DgvVScreen.Location = New Point(My.Settings.DGVLeftMargin, 0)
         If My.Settings.BorderHeight = 0 Then
             MiniMonitor.DgvVScreen.CellBorderStyle = DataGridViewCellBorderStyle.SunkenHorizontal
         Else

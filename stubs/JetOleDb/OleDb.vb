@@ -58,9 +58,9 @@ Public Class OleDbCommand
 End Class
 
 Public Class OleDbDataReader
-    Private ReadOnly Reader As IDataReader
+    Private ReadOnly Reader As DbDataReader
 
-    Friend Sub New(reader As IDataReader)
+    Friend Sub New(reader As DbDataReader)
         Me.Reader = reader
     End Sub
 
@@ -72,7 +72,7 @@ Public Class OleDbDataReader
 
     Public ReadOnly Property HasRows As Boolean
         Get
-            Return CType(Reader, DbDataReader).HasRows
+            Return Reader.HasRows
         End Get
     End Property
 
