@@ -148,6 +148,7 @@ Public Class MainForm
         DGV.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
 
         PaddingSet()
+        FitRows(DGV)
 
     End Sub
     Private Sub PaddingSet()
@@ -157,8 +158,43 @@ Public Class MainForm
         top = Int((DGV.Height - 460) / (intNoOfRace * 2))
         DGV.DefaultCellStyle.Padding = New Padding(0, top, 0, top)
     End Sub
+    ''' <summary>
+    ''' Raises each row that is shorter than its cells' text, every line, plus the cell's padding,
+    ''' as AutoSizeRowsMode AllCells does on Windows. Mono's DataGridView leaves out the padding,
+    ''' sizes rows only when the mode is set and draws no line that doesn't fit whole. On Windows
+    ''' the rows already fit, so nothing changes there.
+    ''' </summary>
+    Private Sub FitRows(grid As DataGridView)
+        For Each rw As DataGridViewRow In grid.Rows
+            Dim need As Integer = rw.Height
+            For Each cl As DataGridViewCell In rw.Cells
+                Dim st As DataGridViewCellStyle = cl.InheritedStyle
+                ' A wrapping cell is measured within its column's width, a single line at any width.
+                Dim width As Integer = If(st.WrapMode = DataGridViewTriState.True, cl.OwningColumn.Width - st.Padding.Horizontal - 2, 0)
+                If cl.Visible Then need = Math.Max(need, TextRenderer.MeasureText(CStr(cl.FormattedValue), st.Font, New Size(width, 0)).Height + st.Padding.Vertical + 5 + rw.DividerHeight)
+            Next
+            rw.Height = need
+        Next
+    End Sub
+    ''' <summary>
+    ''' The cells take the grid's font (18 pt in ChangeKojin, 13 pt in ChangeRelay), as .NET
+    ''' Framework's DataGridView hands a new Font on to its DefaultCellStyle. Mono keeps the
+    ''' designer's 12 pt; on Windows the style ends with this font either way.
+    ''' </summary>
+    Private Sub DGV_FontChanged(sender As Object, e As EventArgs) Handles DGV.FontChanged
+        DGV.DefaultCellStyle.Font = DGV.Font
+    End Sub
     Private Sub BtnQuit_Click(sender As Object, e As EventArgs) Handles btnQuit.Click
         Close()
+    End Sub
+    ''' <summary>
+    ''' Closes the forms this window owns (the monitor), as Windows does with an owner. Mono leaves
+    ''' them open, and the program would not end.
+    ''' </summary>
+    Private Sub MainForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each f As Form In OwnedForms
+            f.Close()
+        Next
     End Sub
 
     Private Sub Btn次競技_Click(sender As Object, e As EventArgs) Handles btn次競技.Click
@@ -440,6 +476,7 @@ Public Class MainForm
                 End If
             End If
         Next
+        FitRows(DGV)
 
         ' blnTest stays True when the first row has no placing, or when there are no rows and the
         ' index throws. In heat view that is the entry-list stage, and only then are the lane-walk
@@ -558,6 +595,7 @@ Public Class MainForm
                     Prev氏名 = DGV.Rows(iRowCnt).Cells(0).Value
                 Next
                 MiniMonitor.DgvVScreen.ClearSelection()
+                FitRows(MiniMonitor.DgvVScreen)
 
                 Dim iW As Integer
                 Dim DgvWidth As Integer
@@ -2174,6 +2212,7 @@ Public Class MainForm
             Next
         Next
         MiniMonitor.DgvVScreen.ClearSelection()
+        FitRows(MiniMonitor.DgvVScreen)
         BlnMonitorChange = False
     End Sub
     ''' <summary>
@@ -2321,6 +2360,7 @@ Public Class MainForm
     ''' </summary>
     Private Sub AnaNon_MainForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         PaddingSet()
+        FitRows(DGV)
     End Sub
 
     ''' <summary>

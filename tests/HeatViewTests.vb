@@ -50,6 +50,7 @@ Public Class HeatViewTests
         Assert.Equal("松本 四美" & vbCrLf & "マツモト ヨツミ", main.DGV.Rows(0).Cells("第４泳者").Value)
         Assert.Equal(" 4:01.00" & vbCrLf & "(  59.80)", main.DGV.Rows(0).Cells("ゴールタイム").Value)
         Assert.Equal("大会新【大会新】", main.DGV.Rows(0).Cells("備考").Value)
+        Meet.AssertRowsFitTheirText(main.DGV)
     End Sub
 
     <Fact>

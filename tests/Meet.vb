@@ -42,6 +42,19 @@ Module Meet
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(name).Value)).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Asserts that each row is at least as tall as the text of each of its visible cells, every
+    ''' line, plus the cell's padding.
+    ''' </summary>
+    Sub AssertRowsFitTheirText(grid As DataGridView)
+        For Each r As DataGridViewRow In grid.Rows
+            For Each c As DataGridViewCell In r.Cells.Cast(Of DataGridViewCell).Where(Function(x) x.Visible)
+                Dim need As Integer = TextRenderer.MeasureText(CStr(c.FormattedValue), c.InheritedStyle.Font).Height + c.InheritedStyle.Padding.Vertical
+                Assert.True(r.Height >= need, String.Format("row {0} is {1} px, '{2}' needs {3}", r.Index, r.Height, c.FormattedValue, need))
+            Next
+        Next
+    End Sub
+
     ''' <summary>Lets the forms' timers run for a while.</summary>
     Sub Pump(milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)

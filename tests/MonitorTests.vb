@@ -21,6 +21,7 @@ Public Class MonitorTests
         Assert.True(main.TimerSub.Enabled)
         Assert.Equal(6, monitor.DgvVScreen.Rows.Count)
         Assert.Equal("佐藤 次郎", monitor.DgvVScreen.Rows(0).Cells("氏名").Value)
+        Meet.AssertRowsFitTheirText(monitor.DgvVScreen)
         main.BtnVScreen.PerformClick()
         Assert.Equal(FormBorderStyle.None, monitor.FormBorderStyle)
         Assert.Equal(New Point(0, 0), monitor.Location)

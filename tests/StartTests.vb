@@ -32,9 +32,25 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub FirstHeatsRowsShowTheirTextInTheGridsFont()
+        Dim main = Meet.Open()
+        Assert.Equal(main.DGV.Font, main.DGV.Rows(0).Cells("氏名").InheritedStyle.Font)
+        Meet.AssertRowsFitTheirText(main.DGV)
+    End Sub
+
+    <Fact>
     Public Sub QuitClosesTheMainWindow()
         Dim main = Meet.Open()
         main.btnQuit.PerformClick()
         Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheMainWindowClosesTheMonitor()
+        Dim main = Meet.Open()
+        main.BtnVScreen.PerformClick()
+        Dim monitor = MyProject.Forms.MiniMonitor
+        main.btnQuit.PerformClick()
+        Assert.True(monitor.IsDisposed)
     End Sub
 End Class
