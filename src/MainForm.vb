@@ -184,6 +184,15 @@ Public Class MainForm
     Private Sub DGV_FontChanged(sender As Object, e As EventArgs) Handles DGV.FontChanged
         DGV.DefaultCellStyle.Font = DGV.Font
     End Sub
+    ''' <summary>
+    ''' A copy of a main grid's column for the monitor, with its own copy of the header cell, as
+    ''' .NET Framework's Clone gives. Mono's clone shares the header cell, and adding it to the
+    ''' monitor's grid would take the header away from the main grid.
+    ''' </summary>
+    Private Function CloneColumn(col As DataGridViewColumn) As DataGridViewColumn
+        CloneColumn = col.Clone
+        CloneColumn.HeaderCell = col.HeaderCell.Clone
+    End Function
     Private Sub BtnQuit_Click(sender As Object, e As EventArgs) Handles btnQuit.Click
         Close()
     End Sub
@@ -535,7 +544,7 @@ Public Class MainForm
                     If DGV.Columns(i).HeaderText = "しめい" Then
                         ColumnShimei = i
                     Else
-                        MiniMonitor.DgvVScreen.Columns.Add(DGV.Columns(i).Clone)
+                        MiniMonitor.DgvVScreen.Columns.Add(CloneColumn(DGV.Columns(i)))
                     End If
                 Next
 
@@ -2136,7 +2145,7 @@ Public Class MainForm
             If DGV.Columns(ik).HeaderText = "しめい" Then
                 ColumnShimei = ik
             Else
-                MiniMonitor.DgvVScreen.Columns.Add(DGV.Columns(ik).Clone)
+                MiniMonitor.DgvVScreen.Columns.Add(CloneColumn(DGV.Columns(ik)))
             End If
         Next
         Dim iNo As Integer

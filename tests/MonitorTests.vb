@@ -42,6 +42,17 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
+    Public Sub MainGridKeepsItsColumnHeadersInAHeatAndInTheEventView()
+        OpenMonitor()
+        Dim main = MyProject.Forms.MainForm
+        For Each view In {"heat", "event"}
+            Assert.All(main.DGV.Columns.Cast(Of DataGridViewColumn), Sub(c) Assert.Same(main.DGV, c.HeaderCell.DataGridView))
+            main.btn種目別競技結果.PerformClick()
+            Meet.Pump(700)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub KillHidesTheGridAndItStaysHiddenWhenTheMonitorReopens()
         Dim monitor = OpenMonitor()
         Dim main = MyProject.Forms.MainForm
