@@ -399,6 +399,8 @@ Public Class MainForm
         MiniMonitor.DgvVScreen.Height = MiniMonitor.MMPanel.Height
         MiniMonitor.MMPanel.Location = New Point(0, My.Settings.DGV_Top)
         If bln種目別 = True Then
+            ' Polling redraws the heat view, so it stops here; the heat view starts it again.
+            TmrRT.Enabled = False
             LblLast.Visible = False
             btn種目別競技結果.Text = "組別競技結果に変更" & Chr(13) & Chr(10) & "(&C)"
             DGV.AlternatingRowsDefaultCellStyle.BackColor =
@@ -1506,6 +1508,7 @@ Public Class MainForm
                 objRow.Height = RowHeight
                 DGV.Rows.Add(objRow)
             Next
+            TmrRT.Enabled = True
         Else
             dv.Sort = "有効 desc ,ゴール,棄権印刷マーク"
             Dim prevGoalTime As String = ""
@@ -2264,21 +2267,28 @@ Public Class MainForm
 
         objConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0" _
             & ";Data Source=" & My.Settings.ResultDataFileName & ";Persist Security Info=False"
-        objConnection.Open()
         Try
-            objCommand = objConnection.CreateCommand
-        Catch ex As Exception
-            objCommand = objConnection.CreateCommand
-        End Try
-        SelectPro = cmbPro.SelectedItem
-        stcPro = SelectPro.Stc
-        objCommand.CommandText =
-                    String.Format("SELECT COUNT(*)
+            objConnection.Open()
+            Try
+                objCommand = objConnection.CreateCommand
+            Catch ex As Exception
+                objCommand = objConnection.CreateCommand
+            End Try
+            SelectPro = cmbPro.SelectedItem
+            stcPro = SelectPro.Stc
+            objCommand.CommandText =
+                        String.Format("SELECT COUNT(*)
                     FROM 記録マスター INNER JOIN プログラム ON 記録マスター.UID = プログラム.UID
                     WHERE プログラム.競技番号 = {0} 
                     AND 記録マスター.組 = {1} AND 事由入力ステータス = 0 AND 選手番号 >0 AND (ゴール is null OR ゴール='')", stcPro.Pnum, stcPro.Kumi)
-        strCnt = objCommand.ExecuteScalar()
-        objConnection.Close()
+            strCnt = objCommand.ExecuteScalar()
+        Catch ex As Exception
+            ' The file can't be read this second (the results system holds or replaces it). The
+            ' next tick tries again.
+            Exit Sub
+        Finally
+            objConnection.Close()
+        End Try
         If strCnt = 0 Then
             TmrRT.Enabled = False
             ChangeStart(False)

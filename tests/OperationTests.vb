@@ -100,5 +100,13 @@ Public Class OperationTests
         Assert.False(main.TmrRT.Enabled)
         Assert.Equal({"【1】", "【2】", "【2】"}, Meet.Column(main.DGV, "着順"))
         Assert.Equal("中村 九郎", main.DGV.Rows(0).Cells("氏名").Value)
+
+        Meet.Run(file, "UPDATE 記録マスター SET ゴール = NULL WHERE 選手番号 > 106 AND 選手番号 < 110;")
+        main.btn再読込み.PerformClick()
+        main.btn種目別競技結果.PerformClick()
+        Meet.Run(file, "UPDATE 記録マスター SET ゴール = '2:05.00' WHERE 選手番号 > 106 AND 選手番号 < 110;")
+        Meet.Pump(1500)
+        Assert.Equal("組別競技結果に変更" & vbCrLf & "(&C)", main.btn種目別競技結果.Text)
+        Assert.Equal(9, main.DGV.Rows.Count)
     End Sub
 End Class
