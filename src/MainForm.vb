@@ -235,7 +235,7 @@ Public Class MainForm
         Dim ProId As Integer = 0
         Dim pNum As Integer = 0
         Dim stcPro As StcProgram
-        Dim ObjComand As New OleDbCommand
+        Dim ObjCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
         Dim ObjConnection As New OleDbConnection
         strMdb = My.Settings.ResultDataFileName
@@ -250,11 +250,11 @@ Public Class MainForm
         ObjConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0" _
                 & ";Data Source=" & strMdb & ";Persist Security Info=False"
         ObjConnection.Open()
-        ObjComand = ObjConnection.CreateCommand
-        ObjComand.CommandText = "SELECT プログラム.*, クラス.クラス名称" _
+        ObjCommand = ObjConnection.CreateCommand
+        ObjCommand.CommandText = "SELECT プログラム.*, クラス.クラス名称" _
                         & " FROM プログラム LEFT JOIN クラス ON プログラム.クラス番号 = クラス.番号" _
                         & " ORDER BY プログラム.競技番号;"
-        objReader = ObjComand.ExecuteReader()
+        objReader = ObjCommand.ExecuteReader()
 
         cmbPro.Items.Clear()
         With cmbPro
@@ -264,7 +264,7 @@ Public Class MainForm
         End With
         Dim iKumi As Integer
         Dim ik As Integer
-        Dim Deisplay As String
+        Dim Display As String
         Do Until objReader.Read() = False
             If pNum < objReader.Item("競技番号") Then
                 pNum = objReader.Item("競技番号")
@@ -273,7 +273,7 @@ Public Class MainForm
             iKumi = objReader.Item("組")
             ''''''''''競技データ作成'''''''
             For ik = 1 To iKumi
-                Deisplay = ""
+                Display = ""
                 proItem = New ProCmb
                 ProId = ProId + 1
                 With objReader
@@ -327,7 +327,7 @@ Public Class MainForm
                     End If
 
                     If stcPro.Kumisuu = 1 Then
-                        Deisplay = "No." & stcPro.Pnum & " " _
+                        Display = "No." & stcPro.Pnum & " " _
                             & SyounenAB(stcPro.ClassJ, stcPro.SexJ) & " " _
                             & stcPro.Kyori & stcPro.Syumoku & " " _
                             & stcPro.Yoketu & " " & stcPro.Time
@@ -335,7 +335,7 @@ Public Class MainForm
                     Else
                         ' Example ending for heat 1 of 3: "予選 1組/3組". The heat number is padded to
                         ' two characters.
-                        Deisplay = "No." & stcPro.Pnum & " " _
+                        Display = "No." & stcPro.Pnum & " " _
                          & SyounenAB(stcPro.ClassJ, stcPro.SexJ) & " " _
                          & stcPro.Kyori & stcPro.Syumoku & " " _
                          & stcPro.Yoketu _
@@ -344,12 +344,12 @@ Public Class MainForm
 
                         ' The scheduled time appears only on the first heat of a multi-heat event.
                         If ik = 1 Then
-                            Deisplay = Deisplay & " " & stcPro.Time
+                            Display = Display & " " & stcPro.Time
                         End If
                     End If
                 End With
                 With proItem
-                    .DisplayString = Deisplay
+                    .DisplayString = Display
                     ' StcProgram is a structure, so each item receives its own copy even though
                     ' stcPro is reused.
                     .Stc = stcPro
@@ -550,16 +550,16 @@ Public Class MainForm
                     End If
                 Next
 
-                Dim Prev氏名 As String = "*****"
+                Dim Prev着順 As String = "*****"
                 Dim iNo As Integer
                 For iRowCnt = 0 To DGV.Rows.Count - 1
-                    ' Rows past the MaxRank limit are still kept while column 0 (the placing,
-                    ' despite the name Prev氏名) matches the row before, so ties at the cut all
-                    ' appear. Example: MaxRank 3 with placings 【1】【2】【3】【3】【5】 shows four rows.
+                    ' Rows past the MaxRank limit are still kept while column 0 (the placing)
+                    ' matches the row before, so ties at the cut all appear. Example: MaxRank 3
+                    ' with placings 【1】【2】【3】【3】【5】 shows four rows.
                     ' This relies on DGV being sorted by placing so that ties sit next to each
                     ' other. The kept rows then form a prefix of DGV, so iRowCnt is also a valid
                     ' DgvVScreen row index.
-                    If (iRowCnt >= iCntOfMMaxRank) And (DGV.Rows(iRowCnt).Cells(0).Value <> Prev氏名) Then
+                    If (iRowCnt >= iCntOfMMaxRank) And (DGV.Rows(iRowCnt).Cells(0).Value <> Prev着順) Then
                         Continue For
                     End If
                     MiniMonitor.DgvVScreen.Rows.Add()
@@ -603,7 +603,7 @@ Public Class MainForm
                             DGV.Rows(iRowCnt).Cells(colCnt).Style.ForeColor
 
                     Next
-                    Prev氏名 = DGV.Rows(iRowCnt).Cells(0).Value
+                    Prev着順 = DGV.Rows(iRowCnt).Cells(0).Value
                 Next
                 MiniMonitor.DgvVScreen.ClearSelection()
                 FitRows(MiniMonitor.DgvVScreen)
@@ -1989,14 +1989,14 @@ Public Class MainForm
     ''' Matches 予決 exactly. Ｂ決勝 and any other text fall back to the final lane count.
     ''' </summary>
     Private Function NoOfLane(stcpro As StcProgram) As Integer
-        Dim swtchnwd = stcpro.Yoketu
-        If swtchnwd = "予選" Then
+        Dim strYoketu = stcpro.Yoketu
+        If strYoketu = "予選" Then
             Return intNoOfYosen
-        ElseIf swtchnwd = "タイム決勝" Then
+        ElseIf strYoketu = "タイム決勝" Then
             Return intNoOfTime
-        ElseIf swtchnwd = "決勝" Then
+        ElseIf strYoketu = "決勝" Then
             Return intNoOfFinal
-        ElseIf swtchnwd = "Ｂ決勝" Then
+        ElseIf strYoketu = "Ｂ決勝" Then
             Return intNoOfFinal
         Else
             Return intNoOfFinal
@@ -2234,7 +2234,7 @@ Public Class MainForm
     Public BlnMonitorChange As Boolean = True
     Public Const MMTop As Integer = 60
     Public DGVFontName As String = "游ゴシック"
-    Private Sub MMSetting_Click_1(sender As Object, e As EventArgs) Handles MMSetting.Click
+    Private Sub MMSetting_Click(sender As Object, e As EventArgs) Handles MMSetting.Click
         Dim childForm1 As New MMSetting
         childForm1.ShowDialog()
         ChangeStart(False)
@@ -2244,7 +2244,7 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BtnKill.Click
+    Private Sub BtnKill_Click(sender As Object, e As EventArgs) Handles BtnKill.Click
         MiniMonitor.DgvVScreen.Visible = Not MiniMonitor.DgvVScreen.Visible
         If MiniMonitor.DgvVScreen.Visible Then
             BtnKill.Text = "競-消"
@@ -2354,18 +2354,18 @@ Public Class MainForm
     ''' <summary>
     ''' Redraws heat view even when chkStart is off.
     ''' </summary>
-    Private Sub BhkKamei_CheckedChanged(sender As Object, e As EventArgs) Handles chkKamei.CheckedChanged
+    Private Sub ChkKamei_CheckedChanged(sender As Object, e As EventArgs) Handles chkKamei.CheckedChanged
         ChangeStart(False)
     End Sub
 
-    Private Sub BhkYomi_CheckedChanged(sender As Object, e As EventArgs) Handles chkYomi.CheckedChanged
+    Private Sub ChkYomi_CheckedChanged(sender As Object, e As EventArgs) Handles chkYomi.CheckedChanged
         ChangeStart(False)
     End Sub
 
     ''' <summary>
     ''' The flag is flipped before the redraw so that TimerSub applies it to the swimmer columns.
     ''' </summary>
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles BtnOrder.Click
+    Private Sub BtnOrder_Click(sender As Object, e As EventArgs) Handles BtnOrder.Click
         My.Settings.Order_Visible = Not My.Settings.Order_Visible
         If My.Settings.Order_Visible Then
             BtnOrder.Text = "O-消"
@@ -2377,7 +2377,7 @@ Public Class MainForm
     ''' <summary>
     ''' Row padding depends on the grid height, so it is recomputed on every resize.
     ''' </summary>
-    Private Sub AnaNon_MainForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub MainForm_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         PaddingSet()
         FitRows(DGV)
     End Sub

@@ -1,6 +1,6 @@
 Public Class MiniMonitor
 
-    Private Sub VScreen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub MiniMonitor_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.ControlBox = False
         Me.BackColor = Color.FromArgb(0, 255, 0)
