@@ -86,12 +86,10 @@ Public Class MainForm
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strMdb As String
-        Dim intLane As Integer
         strMdb = My.Settings.ResultDataFileName
         Dim objConnection As New OleDbConnection
         Dim objCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
-        Dim s As String
         Me.Text = "belrador～ズ" & "  Version" & My.Application.Info.Version.ToString & "　イラ～ズ　シリーズ　第３弾　by caltedor"
         objConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0" _
                 & ";Data Source=" & strMdb & ";Persist Security Info=False"
@@ -230,7 +228,6 @@ Public Class MainForm
     End Sub
 
     Private Sub ChangeProgram()
-        Dim blnNaisi As Boolean = False
         Dim strMdb As String
         Dim ProId As Integer = 0
         Dim pNum As Integer = 0
@@ -432,7 +429,6 @@ Public Class MainForm
                 MiniMonitor.BackgroundImage = My.Resources.競技タイトルバナーC
             End If
         Else
-            Dim LbO As String = ""
 
             ' "Last heat" shows only when the event has more than one heat and this is the final
             ' one.
@@ -577,7 +573,7 @@ Public Class MainForm
                                 Dim f As Integer = DGV.Rows(iRowCnt).Cells(colCnt).Value.ToString.IndexOf(vbCrLf)
                                 ' The swimmer header digit is narrowed and joined to the name
                                 ' before CrLf. Example: "第１泳者" gives "1.name".
-                                MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = StrConv(DGV.Columns(colCnt).HeaderText.ToString.Substring(1, 1), VbStrConv.Narrow, 0) & "." & lbl.Substring(0, f)
+                                MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = StrConv(DGV.Columns(colCnt).HeaderText.Substring(1, 1), VbStrConv.Narrow, 0) & "." & lbl.Substring(0, f)
                             Else
                                 ' The duplicate-surname marker is removed for the monitor.
                                 MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = lbl.Replace("◆", "")
@@ -611,9 +607,7 @@ Public Class MainForm
                 Dim iW As Integer
                 Dim DgvWidth As Integer
 
-                Dim iH As Integer
                 Dim RowHi As Integer
-                Dim iDgvTop As Integer
 
 
                 iW = MiniMonitor.DgvVScreen.Location.X
@@ -765,8 +759,7 @@ Public Class MainForm
         ' Cells are later filled by position: 0 placing, 1 lane, 2 name, 3 kana, 4 affiliation, 5
         ' goal, 6 remarks. Adding or reordering columns shifts every index.
         DGV.Columns.Add("着順", "着順")
-        ' The placing column borrows MMTop (60) as its width.
-        DGV.Columns("着順").Width = MainForm.MMTop
+        DGV.Columns("着順").Width = 60
         DGV.Columns("着順").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
         DGV.Columns.Add("レーン", "ﾚｰﾝ")
@@ -794,11 +787,9 @@ Public Class MainForm
         DGV.Columns.Add("備考", "備考")
         DGV.Columns("備考").Width = 225
 
-        Dim stcList As List(Of StcKakunin)
         Dim objConnection As New OleDbConnection
         Dim objCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
-        Dim Syumoku As String
         Dim dt_data As New DataTable
         dt_data.Columns.Add("競技番号")
         dt_data.Columns.Add("組")
@@ -951,9 +942,8 @@ Public Class MainForm
                 Else
                     With objRow
                         If CheckZero(stcPro) Then
-                            ' The string minus integer is converted to a number. Example: roop 1
-                            ' shows lane 0.
-                            .Cells(1).Value = roop.ToString - 1
+                            ' Example: roop 1 shows lane 0.
+                            .Cells(1).Value = roop - 1
                         Else
                             .Cells(1).Value = roop.ToString
                         End If
@@ -970,8 +960,6 @@ Public Class MainForm
             Dim prevGoalTime As String = ""
             Dim assignRank As Integer = 1
             Dim sameRank As Integer = 0
-            Dim PrevPJuni As String = "*****"
-            Dim ir As Integer = 0
             For Each drv As DataRowView In dv
                 ' Tied goal times share a rank and the next rank skips. Example: 30.10, 30.10,
                 ' 30.50 give 1, 1, 3: sameRank counts the tie, and assignRank adds it on when the
@@ -1106,11 +1094,9 @@ Public Class MainForm
         DGV.Columns.Add("備考", "備考")
         DGV.Columns("備考").Width = 250
 
-        Dim stcList As List(Of StcKakunin)
         Dim objConnection As New OleDbConnection
         Dim objCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
-        Dim Syumoku As String
         Dim dt_data As New DataTable
         dt_data.Columns.Add("競技番号")
         dt_data.Columns.Add("組")
@@ -1320,11 +1306,9 @@ Public Class MainForm
         DGV.Columns.Add("備考", "備考")
         DGV.Columns("備考").Width = 180
 
-        Dim stcList As List(Of StcKakunin)
         Dim objConnection As New OleDbConnection
         Dim objCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
-        Dim Syumoku As String
         Dim dt_data As New DataTable
         dt_data.Columns.Add("競技番号")
         dt_data.Columns.Add("組")
@@ -1358,7 +1342,6 @@ Public Class MainForm
 
         Dim Pnum As Integer = stcPro.Pnum
         Dim newPnum As Integer = stcPro.Pnum
-        Dim KumiCount As Integer = stcPro.Kumisuu
         If CbxCombine.Checked = True Then
             Pnum = Pnum + 1
         End If
@@ -1499,7 +1482,7 @@ Public Class MainForm
                 Else
                     With objRow
                         If CheckZero(stcPro) Then
-                            .Cells(1).Value = roop.ToString - 1
+                            .Cells(1).Value = roop - 1
                         Else
                             .Cells(1).Value = roop.ToString
                         End If
@@ -1701,11 +1684,9 @@ Public Class MainForm
         DGV.Columns.Add("備考", "備考")
         DGV.Columns("備考").Width = 180
 
-        Dim stcList As List(Of StcKakunin)
         Dim objConnection As New OleDbConnection
         Dim objCommand As New OleDbCommand
         Dim objReader As OleDbDataReader
-        Dim Syumoku As String
         Dim dt_data As New DataTable
         dt_data.Columns.Add("競技番号")
         dt_data.Columns.Add("組")
@@ -2167,7 +2148,7 @@ Public Class MainForm
                     Dim lbl As String = DGV.Rows(iRowCnt).Cells(colCnt).Value.ToString
                     If DGV.Columns(colCnt).HeaderText.Contains("泳者") Then
                         Dim f As Integer = DGV.Rows(iRowCnt).Cells(colCnt).Value.ToString.IndexOf(vbCrLf)
-                        MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = StrConv(DGV.Columns(colCnt).HeaderText.ToString.Substring(1, 1), VbStrConv.Narrow, 0) & "." & lbl.Substring(0, f)
+                        MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = StrConv(DGV.Columns(colCnt).HeaderText.Substring(1, 1), VbStrConv.Narrow, 0) & "." & lbl.Substring(0, f)
                     Else
                         MiniMonitor.DgvVScreen.Rows(iRowCnt).Cells(iNo).Value = lbl.Replace("◆", "")
                     End If
@@ -2218,7 +2199,7 @@ Public Class MainForm
                     MiniMonitor.DgvVScreen.Rows(iRowCnt).DividerHeight = My.Settings.BorderHeight
                 End If
                 ' Swimmer columns follow Order_Visible, which BtnOrder toggles.
-                If DGV.Columns(colCnt).HeaderText.ToString.EndsWith("泳者") Then
+                If DGV.Columns(colCnt).HeaderText.EndsWith("泳者") Then
                     MiniMonitor.DgvVScreen.Columns(iNo).Visible = My.Settings.Order_Visible
                 End If
             Next
