@@ -485,13 +485,13 @@ Public Class MainForm
         Next
         FitRows(DGV)
 
-        ' blnTest stays True when the first row has no placing, or when there are no rows and the
-        ' index throws. In heat view that is the entry-list stage, and only then are the lane-walk
-        ' arrows shown.
-        Dim blnTest As Boolean = True
+        ' blnEntryList stays True when the first row has no placing, or when there are no rows and
+        ' the index throws. In heat view that is the entry-list stage, and only then are the
+        ' lane-walk arrows shown.
+        Dim blnEntryList As Boolean = True
         Try
             If Not IsNothing(DGV.Rows(0).Cells(0).Value) Then
-                blnTest = False
+                blnEntryList = False
             End If
         Catch oExec As Exception
 
@@ -508,7 +508,7 @@ Public Class MainForm
             End If
         End If
         ' Entry-list heat view: restart the lane walk so that DrawArrow(1) lands on CenterEP(0).
-        If bln種目別 = False And blnTest = True Then
+        If bln種目別 = False And blnEntryList = True Then
             ButtonRA.Visible = True
             ButtonLA.Visible = True
             DGV.ClearSelection()
@@ -524,7 +524,6 @@ Public Class MainForm
         If MiniMonitor.Visible = True Then
             If bln種目別 = True Then
                 Dim ColumnShimei As Integer = 99
-                Dim MaxRowsMonitor As Integer = DGV.Rows.Count
                 Dim iCntOfMMaxRank As Integer = DGV.Rows.Count
                 If My.Settings.MaxRank > 0 Then
                     If DGV.Rows.Count > My.Settings.MaxRank Then
