@@ -2212,7 +2212,6 @@ Public Class MainForm
     ''' it.
     ''' </summary>
     Public BlnMonitorChange As Boolean = True
-    Public Const MMTop As Integer = 60
     Public DGVFontName As String = "游ゴシック"
     Private Sub MMSetting_Click(sender As Object, e As EventArgs) Handles MMSetting.Click
         Dim childForm1 As New MMSetting
